@@ -90,6 +90,41 @@ Partial Public Class Biorhythm
 
   End Function
 
+  ''' <summary>
+  ''' Fills one point a day from DAYS / 2 days before today to DAYS / 2 after, so that today falls on
+  ''' the middle line. iKind 0, 1 and 2 are the 23-day physical, 28-day sensitivity and 33-day
+  ''' intellectual cycles. Days before the birth give negative cycle days, which lie on the same curve.
+  ''' </summary>
+  Private Function calcBioArray(ByVal apBio() As Point, ByVal iKind As Integer) As Boolean
+    Dim iCount As Integer
+    Dim SDate As Date
+    Dim iBio As Integer
+    Dim iCycle As Integer
+
+    Try
+      For iCount = 0 To DAYS
+        SDate = Now.Date.AddDays(iCount - DAYS \ 2)
+        Select Case iKind
+          Case 0
+            iBio = CalcPhysi(SDate)
+            iCycle = 23
+          Case 1
+            iBio = CalcSense(SDate)
+            iCycle = 28
+          Case Else
+            iBio = CalcIntel(SDate)
+            iCycle = 33
+        End Select
+        apBio(iCount).X = CInt(iCount * (GRAPH_WIDTH - 1) / DAYS)
+        apBio(iCount).Y = CInt(GRAPH_HEIGHT / 2 - Math.Sin(2 * Math.PI * iBio / iCycle) * (GRAPH_HEIGHT / 2 - 3))
+      Next
+      Return True
+    Catch ex As Exception
+      Return False
+    End Try
+
+  End Function
+
   Public Function drawPicture(ByRef oGraph As PictureBox) As Boolean
 
     Dim ogra As Graphics
