@@ -61,7 +61,7 @@ Public Class GarnoNia
     Private Sub RadTimer_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RadTimer.MouseClick
         MTxtWake.ReadOnly = True
         MTxtTimer.ReadOnly = False
-        MTxtWake.Text = Nothing
+        MTxtWake.Text = ""
         btnTimeSet.Visible = True
         chkED.Checked = False
         chkED.Enabled = False
@@ -124,6 +124,7 @@ Public Class GarnoNia
                 m_audio.Stop()
             End If
             TM_TIMER.Enabled = False
+            Exit Sub
         Else
             m_bButton = True
             btnTimeSet.Text = "Stop"
@@ -131,10 +132,10 @@ Public Class GarnoNia
         Dim SpliteText() As String
         Dim SetTime As Long = 3 * 60
         Try
-            SpliteText = Split(MTxtTimer.ToString, ":")
-            ' Indices 1 to 3 are read as hours, minutes and seconds. For example, 00:03:00 gives
+            SpliteText = Split(MTxtTimer.Text, ":")
+            ' Indices 0 to 2 are read as hours, minutes and seconds. For example, 00:03:00 gives
             ' 0*3600 + 3*60 + 0 = 180 s, so Interval becomes 180000 ms.
-            SetTime = CInt(SpliteText(1)) * 3600 + CInt(SpliteText(2)) * 60 + CInt(SpliteText(3)) '秒に変換
+            SetTime = CInt(SpliteText(0)) * 3600 + CInt(SpliteText(1)) * 60 + CInt(SpliteText(2)) '秒に変換
             TM_TIMER.Interval = SetTime * 1000                                         '秒に変換しミリ秒にへんかん
             TM_TIMER.Enabled = True
         Catch ex As Exception
@@ -299,6 +300,7 @@ Public Class GarnoNia
     Private Sub 終了ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 終了ToolStripMenuItem.Click
         '***** 終了イベント
         '***** アプリケーションの終了
+        Me.NFI.Visible = False
         Me.Dispose()
     End Sub
 
