@@ -30,11 +30,12 @@ Public MustInherit Class FormTest
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {e})
     End Sub
 
-    ''' <summary>Types a birthday into the box and leaves it, as a user does.</summary>
+    ''' <summary>Double-clicks the birthday box, types a date and leaves the box, as a user does.</summary>
     Protected Shared Sub EnterBirthDay(ByVal f As Global.GarnoNia.GarnoNia, ByVal text As String)
+        f.MTxtBirthDay.Focus()
         Raise(f.MTxtBirthDay, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
         f.MTxtBirthDay.Text = text
-        Raise(f.MTxtBirthDay, "OnLostFocus", EventArgs.Empty)
+        f.SelectNextControl(f.MTxtBirthDay, True, True, True, True)
     End Sub
 
     ''' <summary>Runs the message loop for the given time.</summary>
