@@ -74,13 +74,15 @@ Public Class ClockTests
         Pump(1300)
         Assert.Contains("タイマー", Boxes)
         f.btnTimeSet.PerformClick()
+        Assert.Contains("Audio: stop", Output.ToString)
         Assert.Equal("Set", f.btnTimeSet.Text)
         Assert.False(f.TM_TIMER.Enabled)
     End Sub
 
     ''' <summary>
-    ''' Minimizing hides the window (GarnoNia_Resize, which needs a window manager to see the window
-    ''' minimized); the tray menu brings it back, and 終了 hides the icon and ends with the birthday kept.
+    ''' Minimizing hides the window (GarnoNia_Resize); only a window manager minimizes it, so here it is
+    ''' hidden as that leaves it. The tray menu brings it back; 終了 hides the icon and ends, keeping the
+    ''' birthday.
     ''' </summary>
     <Fact>
     Public Sub TrayMenuRestoresAndEnds()
