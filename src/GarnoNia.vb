@@ -15,6 +15,7 @@ Public Class GarnoNia
     Private m_splBio As splBio                  'Biorhythm表示用のForm
     Private m_bBio As Boolean = False
     Private m_LastDate As Date
+    Private m_strAlarmTime As String = Nothing   '目覚ましを鳴らした時刻(同じ秒に二度鳴らさない)
 
     ''' <summary>
     ''' TM_Clock ticks every 500 ms, so each displayed second is seen at least once by the text
@@ -34,7 +35,8 @@ Public Class GarnoNia
         lblTime.Text = nowTime.ToString("yyyy/MM/dd HH:mm:ss") '現在時刻表示標示用
         '1)音楽ファイルを再生
         '2)メッセージを表示
-        If lblTime.Text = MTxtWake.Text Or (chkED.Checked = True And MTxtWake.Text.ToString = Mid(lblTime.Text.ToString, 12, 8)) Then
+        If (lblTime.Text = MTxtWake.Text Or (chkED.Checked = True And MTxtWake.Text.ToString = Mid(lblTime.Text.ToString, 12, 8))) And lblTime.Text <> m_strAlarmTime Then
+            m_strAlarmTime = lblTime.Text
             MusicStart()
             MsgBox("起きましょう、時間です。", MsgBoxStyle.Exclamation, "目覚まし")
         End If

@@ -44,8 +44,8 @@ Public Class ClockTests
         Raise(f.RadWake, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Assert.False(f.MTxtWake.ReadOnly)
         f.MTxtWake.Text = Now.AddSeconds(1).ToString("yyyy/MM/dd HH:mm:ss")
-        Pump(1600)
-        Assert.Contains("目覚まし", Boxes)
+        Pump(2100)
+        Assert.Equal(New String() {"目覚まし"}, Boxes)
         Assert.Contains("Audio: play " & song, Output.ToString)
     End Sub
 
