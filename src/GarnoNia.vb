@@ -82,6 +82,10 @@ Public Class GarnoNia
     Private Sub OFD_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OFD.FileOk
         Try
             m_strMusicFilePath = OFD.FileName
+            If m_bMusicIsStop = False Then
+                m_audio.Stop()
+                m_bMusicIsStop = True
+            End If
             m_audio = New Audio(m_strMusicFilePath)
             ' The radio buttons and the daily checkbox start disabled in the designer and are
             ' enabled only after an Audio object loads.
