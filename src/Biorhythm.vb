@@ -127,7 +127,7 @@ Partial Public Class Biorhythm
 
   Public Function drawPicture(ByRef oGraph As PictureBox) As Boolean
 
-    Dim ogra As Graphics
+    Dim ogra As Graphics = Nothing
     Dim iCount As Integer
     Try
 
@@ -142,7 +142,9 @@ Partial Public Class Biorhythm
       End If
 
       ' Drawing into a bitmap set as Image keeps the chart after the PictureBox repaints.
+      If Not oGraph.Image Is Nothing Then oGraph.Image.Dispose()
       oGraph.Image = New Bitmap(oGraph.Width, oGraph.Height)
+      ogra.Dispose()
       ogra = Graphics.FromImage(oGraph.Image)
       ogra.DrawRectangle(Pens.Black, New Rectangle(New Point(0, 0), New Size(oGraph.Width - 1, oGraph.Height - 1)))
       ogra.DrawLine(Pens.DarkBlue, New Point(0, CInt(oGraph.Height / 2)), New Point(oGraph.Width, CInt(oGraph.Height / 2)))
@@ -165,6 +167,8 @@ Partial Public Class Biorhythm
     Catch ex As Exception
       MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
       Return False
+    Finally
+      If Not ogra Is Nothing Then ogra.Dispose()
     End Try
 
   End Function
