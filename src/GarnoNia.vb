@@ -153,7 +153,7 @@ Public Class GarnoNia
     ''' An unparsable birthday resets the box to today and keeps it editable and focused. ReadOnly
     ''' is set only after SetBirthDay succeeds.
     ''' </summary>
-    Private Sub MTｘｔBirthDay_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MTxtBirthDay.LostFocus
+    Private Sub MTxtBirthDay_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MTxtBirthDay.LostFocus
         Try
             m_myBio.SetBirthDay(MTxtBirthDay.Text)
         Catch ex As Exception
