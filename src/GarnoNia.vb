@@ -6,7 +6,7 @@ Imports System.Text
 
 Public Class GarnoNia
 
-    Private m_WakeTme As Date = Now.Date         '目覚ましにセットされている時間
+    Private m_WakeTime As Date = Now.Date        '目覚ましにセットされている時間
     Private m_strMusicFilePath As String = Nothing    '再生予定の曲のファイル名
     Private m_bMusicIsStop As Boolean = True     '曲が停止しているかどうかの真偽値 true=停止/false=再生中
     Private m_audio As Audio                     'DirectShowオブジェクト
@@ -135,13 +135,13 @@ Public Class GarnoNia
             m_bButton = True
             btnTimeSet.Text = "Stop"
         End If
-        Dim SpliteText() As String
+        Dim SplitText() As String
         Dim SetTime As Long = 3 * 60
         Try
-            SpliteText = Split(MTxtTimer.Text, ":")
+            SplitText = Split(MTxtTimer.Text, ":")
             ' Indices 0 to 2 are read as hours, minutes and seconds. For example, 00:03:00 gives
             ' 0*3600 + 3*60 + 0 = 180 s, so Interval becomes 180000 ms.
-            SetTime = CInt(SpliteText(0)) * 3600 + CInt(SpliteText(1)) * 60 + CInt(SpliteText(2)) '秒に変換
+            SetTime = CInt(SplitText(0)) * 3600 + CInt(SplitText(1)) * 60 + CInt(SplitText(2)) '秒に変換
             TM_TIMER.Interval = SetTime * 1000                                         '秒に変換しミリ秒にへんかん
             TM_TIMER.Enabled = True
         Catch ex As Exception
@@ -180,7 +180,7 @@ Public Class GarnoNia
     Private Sub GarnoNia_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         '***** Disposedイベント
         '***** この時に誕生日をファイルへあきこましょう！
-        Call WitheBirthDay(MTxtBirthDay.Text)
+        Call WriteBirthDay(MTxtBirthDay.Text)
     End Sub
 
     Private Sub GarnoNia_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -204,7 +204,7 @@ Public Class GarnoNia
     ''' FileMode.Create overwrites any earlier BirthDay.dat. It returns False after showing the
     ''' error.
     ''' </summary>
-    Private Function WitheBirthDay(ByVal BirthDay As Date) As Boolean
+    Private Function WriteBirthDay(ByVal BirthDay As Date) As Boolean
         Dim Folder As String
         Try
             Folder = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\GarnoNia\"
