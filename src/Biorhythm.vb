@@ -30,11 +30,7 @@ Partial Public Class Biorhythm
   End Sub
 
   Private Function GetTotalDate() As Long
-    Dim ltotal_date As Long
-
-    ltotal_date = DateDiff(DateInterval.Day, m_BirthDay, Now.Date)
-
-    Return ltotal_date
+    Return DateDiff(DateInterval.Day, m_BirthDay, Now.Date)
   End Function
 
   Public Function GetSense(ByRef iSense As ULong) As Boolean
@@ -176,7 +172,6 @@ Partial Public Class Biorhythm
   Public Function GetLuckPoint() As Short
     Dim iSense As Short = CShort(CalcSense(Now.Date))
     Dim iIntel As Short = CShort(CalcIntel(Now.Date))
-    Dim sPoint As Short = 0
 
     ' Days 0 and 14 of the 28-day cycle and days 0, 16 and 17 of the 33-day cycle score zero
     ' whatever the other cycle shows.

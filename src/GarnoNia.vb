@@ -35,7 +35,7 @@ Public Class GarnoNia
         lblTime.Text = nowTime.ToString("yyyy/MM/dd HH:mm:ss") '現在時刻表示標示用
         '1)音楽ファイルを再生
         '2)メッセージを表示
-        If (lblTime.Text = MTxtWake.Text Or (chkED.Checked = True And MTxtWake.Text.ToString = Mid(lblTime.Text.ToString, 12, 8))) And lblTime.Text <> m_strAlarmTime Then
+        If (lblTime.Text = MTxtWake.Text Or (chkED.Checked = True And MTxtWake.Text = Mid(lblTime.Text, 12, 8))) And lblTime.Text <> m_strAlarmTime Then
             m_strAlarmTime = lblTime.Text
             MusicStart()
             MsgBox("起きましょう、時間です。", MsgBoxStyle.Exclamation, "目覚まし")
